@@ -482,7 +482,7 @@ Public Class Connect
 
     Private Sub mainIcon_Click(ByVal Ctrl As Microsoft.Office.Core.CommandBarButton, ByRef CancelDefault As Boolean) Handles mainIcon.Click
         Dim ftO As New Options
-        ftO.ShowNode(Options.SelectedPanel.LorviLioU)
+        ftO.ShowNode(Options.SelectedPanel.Configurations)
         ftO.ShowDialog()
         ftO = Nothing
     End Sub
@@ -520,13 +520,13 @@ Public Class Connect
             Dim t As String = DirectCast(Ctrl, Office._CommandBarButton).Tag
 
             If t = "SysalioMail insIcon" Then
-                ftO.ShowNode(Options.SelectedPanel.SysalioMailU)
+                ftO.ShowNode(Options.SelectedPanel.Mail)
             ElseIf t = "SysalioCalendar insIcon" Then
-                ftO.ShowNode(Options.SelectedPanel.SysalioCalendarU)
+                ftO.ShowNode(Options.SelectedPanel.Calendar)
             ElseIf t = "SysalioContacts insIcon" Then
-                ftO.ShowNode(Options.SelectedPanel.SysalioContactsU)
+                ftO.ShowNode(Options.SelectedPanel.Contacts)
             ElseIf t = "SysalioTasks insIcon" Then
-                ftO.ShowNode(Options.SelectedPanel.SysalioTasksU)
+                ftO.ShowNode(Options.SelectedPanel.Tasks)
             End If
             ftO.ShowDialog()
             ftO = Nothing

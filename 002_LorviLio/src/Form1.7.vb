@@ -373,7 +373,7 @@ Partial Friend Class Form1
                 T4TextBox11.Text = calnCallTo.Number
 
                 T4ComboBox12.Items.Add(calnCallTo.Priority.ToString.Replace("CALENDAR_PRIORITY_", ""))
-                T4ComboBox13.Items.Add(calnCallTo.Recurrence.ToString.Replace("CALENDAR_RECURRENCE_", ""))
+                T4ComboBox13.Items.Add(calnCallTo.Recurrence.ToString.Replace("CALENDAR_RECUR_", ""))
                 T4ComboBox14.Items.Add(calnCallTo.Secrecy.ToString.Replace("CALENDAR_SECRECY_", ""))
 
                 T4ComboBox3.SelectedIndex = 0
@@ -394,7 +394,7 @@ Partial Friend Class Form1
                 T4TextBox8.Text = calnMeeting.Location
 
                 T4ComboBox12.Items.Add(calnMeeting.Priority.ToString.Replace("CALENDAR_PRIORITY_", ""))
-                T4ComboBox13.Items.Add(calnMeeting.Recurrence.ToString.Replace("CALENDAR_RECURRENCE_", ""))
+                T4ComboBox13.Items.Add(calnMeeting.Recurrence.ToString.Replace("CALENDAR_RECUR_", ""))
                 T4ComboBox14.Items.Add(calnMeeting.Secrecy.ToString.Replace("CALENDAR_SECRECY_", ""))
 
                 T4TextBox16.Text = calnMeeting.StartTime.ToString
@@ -418,7 +418,7 @@ Partial Friend Class Form1
                 T4TextBox9.Text = calnMemo.Message
 
                 T4ComboBox12.Items.Add(calnMemo.Priority.ToString.Replace("CALENDAR_PRIORITY_", ""))
-                T4ComboBox13.Items.Add(calnMemo.Recurrence.ToString.Replace("CALENDAR_RECURRENCE_", ""))
+                T4ComboBox13.Items.Add(calnMemo.Recurrence.ToString.Replace("CALENDAR_RECUR_", ""))
                 T4ComboBox14.Items.Add(calnMemo.Secrecy.ToString.Replace("CALENDAR_SECRECY_", ""))
 
                 T4TextBox15.Text = calnMemo.StartDate.ToString
@@ -511,20 +511,20 @@ Partial Friend Class Form1
                 Case 0
                     priority = NokiaCLCalendar.CalendarPriority.CALENDAR_PRIORITY_NONE
                 Case 1
-                    priority = NokiaCLCalendar.CalendarPriority.CALENDAR_PRIORITY_LOW
+                    priority = NokiaCLCalendar.CalendarPriority.CALENDAR_PRIORITY_HIGH
                 Case 2
                     priority = NokiaCLCalendar.CalendarPriority.CALENDAR_PRIORITY_NORMAL
                 Case 3
-                    priority = NokiaCLCalendar.CalendarPriority.CALENDAR_PRIORITY_HIGH
+                    priority = NokiaCLCalendar.CalendarPriority.CALENDAR_PRIORITY_LOW
             End Select
 
             Select Case T4ComboBox14.SelectedIndex
                 Case 0
-                    secrecy = NokiaCLCalendar.CalendarSecrecy.CALENDAR_SECRECY_PRIVATE
-                Case 1
                     secrecy = NokiaCLCalendar.CalendarSecrecy.CALENDAR_SECRECY_NONE
-                Case 2
+                Case 1
                     secrecy = NokiaCLCalendar.CalendarSecrecy.CALENDAR_SECRECY_PUBLIC
+                Case 2
+                    secrecy = NokiaCLCalendar.CalendarSecrecy.CALENDAR_SECRECY_PRIVATE
             End Select
 
             If T4ComboBox1.SelectedIndex <> 0 Then

@@ -174,11 +174,13 @@ Public Class SysalioNokiaPhone
 
     Public ReadOnly Property NonConcatenatedLength() As Integer
         Get
+            Return basConstants.NonConcatenatedLength
         End Get
     End Property
 
     Public ReadOnly Property ConcatenatedLength() As Integer
         Get
+            Return basConstants.ConcatenatedLength
         End Get
     End Property
 

@@ -195,7 +195,7 @@ Partial Public Class Options
         GCITextbox3.Text = regFC.UserMobile
         ' An empty serial means the product is still in its trial period, so the days remaining
         ' are shown instead of the serial.
-        If regFC.ProductSerial.Length = 0 Then
+        If Len(regFC.ProductSerial) = 0 Then
             Dim intDays As Integer = 30
             ' CInt rounds to the nearest whole number and breaks ties toward even. For example, a
             ' trial date 10.6 days back gives 30 - 11 = 19 days left.
@@ -295,7 +295,7 @@ Partial Public Class Options
         Button3.Enabled = True
     End Sub
 
-    Private Sub GPCheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub GPCheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GPCheckBox4.CheckedChanged
         Button3.Enabled = True
         MsgBox("Requires Outlook to be restarted for this to take effect!", , "LorviLio")
     End Sub
@@ -322,15 +322,15 @@ Partial Public Class Options
         Return True
     End Function
 
-    Private Sub PCheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PCheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PCheckBox1.CheckedChanged
         Button3.Enabled = True
     End Sub
 
-    Private Sub PCheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PCheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PCheckBox2.CheckedChanged
         Button3.Enabled = True
     End Sub
 
-    Private Sub PCheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PCheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PCheckBox3.CheckedChanged
         Button3.Enabled = True
     End Sub
 #End Region
@@ -581,7 +581,7 @@ Partial Public Class Options
         Return True
     End Function
 
-    Private Sub FMNComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FMNComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FMNComboBox1.SelectedIndexChanged
         If FMNComboBox1.SelectedIndex = 0 Then
             FMNTextBox1.Enabled = True
             FMNCheckBox1.Enabled = True
@@ -610,7 +610,7 @@ Partial Public Class Options
         Button3.Enabled = True
     End Sub
 
-    Private Sub FMNTextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FMNTextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FMNTextBox1.TextChanged
         FMNLabel6.Text = "No of Chars: " & Len(FMNTextBox1.Text)
         If Len(FMNTextBox1.Text) > 160 Then
             FMNLabel7.Text = "No of SMS: " & Math.Ceiling(Len(FMNTextBox1.Text) / 153)
@@ -620,7 +620,7 @@ Partial Public Class Options
         Button3.Enabled = True
     End Sub
 
-    Private Sub FMNCheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FMNCheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FMNCheckBox1.CheckedChanged
         Button3.Enabled = True
     End Sub
 #End Region

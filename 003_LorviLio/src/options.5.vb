@@ -370,38 +370,37 @@ Partial Public Class Options
     End Sub
 
     ''' <summary>
-    ''' Unlike the contacts and calendar handlers, these carry no Handles clause, so they run only
-    ''' if wired to the boxes some other way.
+    ''' As with the contacts and calendar boxes, each tasks box hands off to taskCheckbox.
     ''' </summary>
-    Private Sub FTCheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FTCheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FTCheckBox1.CheckedChanged
         taskCheckbox()
     End Sub
 
-    Private Sub FTCheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FTCheckBox2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FTCheckBox2.CheckedChanged
         taskCheckbox()
     End Sub
 
-    Private Sub FTCheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FTCheckBox3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FTCheckBox3.CheckedChanged
         taskCheckbox()
     End Sub
 
-    Private Sub FTCheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FTCheckBox4_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FTCheckBox4.CheckedChanged
         taskCheckbox()
     End Sub
 
-    Private Sub FTCheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FTCheckBox5_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FTCheckBox5.CheckedChanged
         taskCheckbox()
     End Sub
 
-    Private Sub FTCheckBox6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FTCheckBox6_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FTCheckBox6.CheckedChanged
         taskCheckbox()
     End Sub
 
-    Private Sub FTCheckBox7_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FTCheckBox7_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FTCheckBox7.CheckedChanged
         taskCheckbox()
     End Sub
 
-    Private Sub FTCheckBox8_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub FTCheckBox8_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FTCheckBox8.CheckedChanged
         taskCheckbox()
     End Sub
 
