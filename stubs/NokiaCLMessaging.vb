@@ -61,11 +61,21 @@ Namespace NokiaCLMessaging
         Public Property ProtocolID As Byte Implements IGSMSubmit.ProtocolID
         Public Property DataCodingScheme As Byte Implements IGSMSubmit.DataCodingScheme
         Public Property ValidityPeriodRelative As Byte Implements IGSMSubmit.ValidityPeriodRelative
+        Private header As Byte()
+
+        ''' <summary>Setting it copies the bytes, as a COM array argument is copied.</summary>
         Public Property UserDataHeader As Byte() Implements IGSMDeliver.UserDataHeader, IGSMSubmit.UserDataHeader
+            Get
+                Return header
+            End Get
+            Set(ByVal value As Byte())
+                header = If(value Is Nothing, Nothing, DirectCast(value.Clone(), Byte()))
+            End Set
+        End Property
 
         Friend Function Copy() As GSMMessage
             Dim c As GSMMessage = DirectCast(MemberwiseClone(), GSMMessage)
-            If UserDataHeader IsNot Nothing Then c.UserDataHeader = DirectCast(UserDataHeader.Clone(), Byte())
+            c.UserDataHeader = header
             Return c
         End Function
     End Class

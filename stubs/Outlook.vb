@@ -473,9 +473,7 @@ Namespace Microsoft.Office.Interop.Outlook
         End Sub
 
         Friend Sub close(ByVal Item As Object)
-            For Each i As Inspector In list
-                If i.CurrentItem Is Item Then list.Remove(i)
-            Next
+            list.RemoveAll(Function(i) i.CurrentItem Is Item)
         End Sub
     End Class
 

@@ -83,7 +83,9 @@ Public Module Dialogs
             Dim field As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
             Seen.Add(If(field Is Nothing, "", CStr(field.GetValue(f)) & " | ") & f.Text)
             If answers.Count > 0 Then
-                answers.Dequeue()(f)
+                ' Posted, so this tick returns and the timer can answer a window that the answer opens.
+                Dim answer As Action(Of Form) = answers.Dequeue()
+                f.BeginInvoke(answer, f)
             Else
                 f.DialogResult = DialogResult.Cancel
             End If
