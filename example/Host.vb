@@ -19,7 +19,7 @@ Public Class Host
         "  add <folder> <Field>=<value>; .. add an item with these fields to a folder (e.g. Contacts, LorviLio/Inbox)" & vbNewLine &
         "  open <folder> <n>                open the folder's n-th item" & vbNewLine &
         "  set <Field>=<value>              set a field of the open item" & vbNewLine &
-        "  save | send                      save the open item (and close it) | send the open mail" & vbNewLine &
+        "  save | close | send              save and close | close without saving | send the open item" & vbNewLine &
         "  list <folder>                    list a folder's items and sub-folders" & vbNewLine &
         "  windows                          show the open windows and what they say" & vbNewLine &
         "  type <text> | press <caption>    type into / press a button of the window on top" & vbNewLine &
@@ -69,6 +69,8 @@ Public Class Host
                     SetFields(OpenItem(), rest)
                 Case "save"
                     Outlook.ActiveInspector.Close(Microsoft.Office.Interop.Outlook.OlInspectorClose.olSave)
+                Case "close"
+                    Outlook.ActiveInspector.Close(Microsoft.Office.Interop.Outlook.OlInspectorClose.olDiscard)
                 Case "send"
                     DirectCast(OpenItem(), Outlook.MailItem).Send()
                 Case "list"
