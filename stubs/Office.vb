@@ -196,11 +196,38 @@ Namespace Microsoft.Office.Core
 
         Public Event Click(ByVal Ctrl As CommandBarButton, ByRef CancelDefault As Boolean)
 
+        ''' <summary>Every button made, so that a click reaches the buttons that share its Tag.</summary>
+        Private Shared ReadOnly made As New List(Of WeakReference)
+
+        Public Sub New()
+            made.Add(New WeakReference(Me))
+        End Sub
+
+        ''' <summary>
+        ''' As in Office, a click raises Click on this button and on every other one with the same
+        ''' (non-empty) Tag, each passing itself as Ctrl.
+        ''' </summary>
         Public Overrides Sub Execute()
             MyBase.Execute()
             Dim cancelDefault As Boolean = False
+            For Each b As CommandBarButton In sharingTag()
+                b.raiseClick(cancelDefault)
+            Next
+        End Sub
+
+        Private Sub raiseClick(ByRef cancelDefault As Boolean)
             RaiseEvent Click(Me, cancelDefault)
         End Sub
+
+        Private Function sharingTag() As List(Of CommandBarButton)
+            Dim found As New List(Of CommandBarButton)
+            made.RemoveAll(Function(w) Not w.IsAlive)
+            For Each w As WeakReference In made.ToArray()
+                Dim b As CommandBarButton = TryCast(w.Target, CommandBarButton)
+                If b Is Me OrElse (b IsNot Nothing AndAlso Tag <> "" AndAlso b.Tag = Tag) Then found.Add(b)
+            Next
+            Return found
+        End Function
     End Class
 
     Public Class CommandBarPopup
