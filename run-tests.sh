@@ -3,10 +3,10 @@
 # throw-away HOME (Mono keeps the Windows registry there). Ends with "N passed, N failed".
 set -uo pipefail
 cd "$(dirname "$0")"
-dotnet build LorviLio.slnx -nologo -v q || exit 1
+dotnet build LorviLio.slnx -nologo -v q -clp:ErrorsOnly || exit 1
 runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 home=$(mktemp -d)
-HOME=$home MONO_IOMAP=all timeout 2400 xvfb-run -a mono "$runner" tests/bin/Debug/net48/LorviLio.Tests.dll -parallel none -noshadow 2>&1 | tee "$home/run.txt"
+HOME=$home MONO_IOMAP=all timeout 900 xvfb-run -a mono "$runner" tests/bin/Debug/net48/LorviLio.Tests.dll -parallel none -noshadow -noappdomain 2>&1 | tee "$home/run.txt"
 status=${PIPESTATUS[0]}
 summary=$(grep -E "Total: [0-9]+" "$home/run.txt" | tail -1)
 if [ -z "$summary" ]; then echo "0 passed, 1 failed"; exit 1; fi
