@@ -61,12 +61,6 @@ Namespace NokiaCLSettings
         ''' <summary>How many SMS parts the phone memory holds.</summary>
         Public Shared Property SMSCapacity As Integer
 
-        Public Shared ReadOnly Property Connected() As Boolean
-            Get
-                Return isConnected
-            End Get
-        End Property
-
         Public Shared ReadOnly Property Model() As String
             Get
                 Return phoneModel

@@ -3,31 +3,20 @@
 Namespace Microsoft.Office.Core
 
     Public Enum MsoBarPosition
-        msoBarLeft = 0
         msoBarTop = 1
-        msoBarRight = 2
-        msoBarBottom = 3
-        msoBarFloating = 4
-        msoBarPopup = 5
-        msoBarMenuBar = 6
     End Enum
 
     Public Enum MsoControlType
         msoControlButton = 1
         msoControlDropdown = 3
-        msoControlComboBox = 4
         msoControlPopup = 10
     End Enum
 
     Public Enum MsoButtonStyle
-        msoButtonAutomatic = 0
-        msoButtonIcon = 1
-        msoButtonCaption = 2
         msoButtonIconAndCaption = 3
     End Enum
 
     Public Enum MsoComboStyle
-        msoComboNormal = 0
         msoComboLabel = 1
     End Enum
 
@@ -74,7 +63,7 @@ Namespace Microsoft.Office.Core
             For Each b As CommandBar In list
                 If String.Equals(b.Name, Name, StringComparison.OrdinalIgnoreCase) Then Throw New ArgumentException("A command bar named " & Name & " already exists.")
             Next
-            Dim bar As New CommandBar(Me, Name, Position)
+            Dim bar As New CommandBar(Me, Name)
             list.Add(bar)
             Return bar
         End Function
@@ -100,15 +89,13 @@ Namespace Microsoft.Office.Core
         Private ReadOnly owner As CommandBars
 
         Public Property Name() As String
-        Public Property Position() As MsoBarPosition
         ''' <summary>A new bar stays hidden until Visible is set.</summary>
         Public Property Visible() As Boolean
         Public ReadOnly Property Controls() As New CommandBarControls
 
-        Friend Sub New(ByVal bars As CommandBars, ByVal barName As String, ByVal barPosition As MsoBarPosition)
+        Friend Sub New(ByVal bars As CommandBars, ByVal barName As String)
             owner = bars
             Name = barName
-            Position = barPosition
         End Sub
 
         Public Sub Delete()
@@ -119,25 +106,18 @@ Namespace Microsoft.Office.Core
     Public Class CommandBarControls
         Inherits ItemList(Of CommandBarControl)
 
-        ''' <summary>
-        ''' Before is the position (from 1) the new control takes; without it the control goes last.
-        ''' Id, Parameter and Temporary change nothing here.
-        ''' </summary>
+        ''' <summary>The control goes last; Id, Parameter, Before and Temporary change nothing here.</summary>
         Public Function Add(Optional ByVal Type As MsoControlType = MsoControlType.msoControlButton, Optional ByVal Id As Object = Nothing, Optional ByVal Parameter As Object = Nothing, Optional ByVal Before As Object = Nothing, Optional ByVal Temporary As Object = Nothing) As CommandBarControl
             Dim c As CommandBarControl
             Select Case Type
                 Case MsoControlType.msoControlPopup
                     c = New CommandBarPopup
-                Case MsoControlType.msoControlDropdown, MsoControlType.msoControlComboBox
+                Case MsoControlType.msoControlDropdown
                     c = New CommandBarComboBox
                 Case Else
                     c = New CommandBarButton
             End Select
-            If Before Is Nothing Then
-                list.Add(c)
-            Else
-                list.Insert(CInt(Before) - 1, c)
-            End If
+            list.Add(c)
             Return c
         End Function
 
@@ -163,7 +143,6 @@ Namespace Microsoft.Office.Core
         Public Property Tag() As String = ""
         Public Property BeginGroup() As Boolean
         Public Property Enabled() As Boolean = True
-        Public Property Visible() As Boolean = True
         Public Property Width() As Integer
 
         ''' <summary>
@@ -264,12 +243,6 @@ Namespace Microsoft.Office.Core
                 If Value < 0 Or Value > entries.Count Then Throw New ArgumentOutOfRangeException("ListIndex")
                 selected = Value
             End Set
-        End Property
-
-        Public ReadOnly Property List(ByVal Index As Integer) As String
-            Get
-                Return entries(Index - 1)
-            End Get
         End Property
 
         Public ReadOnly Property Text() As String

@@ -31,7 +31,6 @@ Namespace Microsoft.Office.Interop.Outlook
     End Enum
 
     Public Enum OlFlagStatus
-        olNoFlag = 0
         olFlagComplete = 1
         olFlagMarked = 2
     End Enum
@@ -39,7 +38,6 @@ Namespace Microsoft.Office.Interop.Outlook
     Public Enum OlInspectorClose
         olSave = 0
         olDiscard = 1
-        olPromptForSave = 2
     End Enum
 
 #Region "Application"
@@ -316,7 +314,7 @@ Namespace Microsoft.Office.Interop.Outlook
         End Function
 
         ''' <summary>Opens the item in an inspector (or brings its open one forward).</summary>
-        Public Sub Display(Optional ByVal Modal As Object = Nothing)
+        Public Sub Display()
             Application.Inspectors.open(Me)
         End Sub
     End Class
@@ -378,20 +376,10 @@ Namespace Microsoft.Office.Interop.Outlook
     Public Class Attachments
         Inherits ItemList(Of Attachment)
 
-        ''' <summary>Attaches the file at Source (its name is all that is kept).</summary>
-        Public Function Add(ByVal Source As String) As Attachment
-            Dim a As New Attachment(IO.Path.GetFileName(Source))
-            list.Add(a)
-            Return a
-        End Function
     End Class
 
     Public Class Attachment
         Public ReadOnly Property FileName() As String
-
-        Friend Sub New(ByVal name As String)
-            FileName = name
-        End Sub
     End Class
 
     Public Class ContactItem
@@ -566,13 +554,9 @@ Namespace Microsoft.Office.Interop.Outlook
             Return byIndex(Index, Function(s) s.Name)
         End Function
 
-        Public Function Add(ByVal Target As Object, ByVal Name As String, Optional ByVal Index As Object = Nothing) As OutlookBarShortcut
+        Public Function Add(ByVal Target As Object, ByVal Name As String) As OutlookBarShortcut
             Dim s As New OutlookBarShortcut(Target, Name)
-            If Index Is Nothing Then
-                list.Add(s)
-            Else
-                list.Insert(CInt(Index) - 1, s)
-            End If
+            list.Add(s)
             Return s
         End Function
 
