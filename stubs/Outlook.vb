@@ -2,6 +2,7 @@
 ' Outlook with one store (Inbox, Outbox, Sent Items, Deleted Items, Drafts, Contacts, Calendar and
 ' Tasks under one root), its items, the explorer with its command bars and Outlook-bar shortcuts,
 ' the inspectors that Display opens, and the COM add-ins it has loaded.
+' It also holds the registry key Software\Microsoft\Office\10.0\Outlook\Preferences, as an installed Outlook does.
 Imports Microsoft.Office.Core
 
 Namespace Microsoft.Office.Interop.Outlook
@@ -52,7 +53,9 @@ Namespace Microsoft.Office.Interop.Outlook
         Public ReadOnly Property Inspectors() As Inspectors
         Public ReadOnly Property COMAddIns() As COMAddIns
 
+        ''' <summary>An installed Outlook has its Preferences key, where the tray option (MinToTray) lives.</summary>
         Public Sub New()
+            Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Microsoft\Office\10.0\Outlook\Preferences").Close()
             mapi = New [NameSpace](Me)
             Inspectors = New Inspectors()
             COMAddIns = New COMAddIns(Me)

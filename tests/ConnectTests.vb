@@ -12,6 +12,7 @@ Public Class ConnectTests
     ''' <summary>The mobile number typed at registration, which the phone-number prompt offers.</summary>
     Private Const MOBILE As String = "+447700900999"
     Private Const SMS_BACKUP As String = "LorviLio/Backup/" & MOBILE & " SMS Backup (Inbox)"
+    Private Const PHONEBOOK_BACKUP As String = "LorviLio/Backup/" & MOBILE & " Phonebook Backup"
 
     Private ReadOnly out As New IO.StringWriter
     Private ReadOnly reg As New SysalioRegistry
@@ -101,6 +102,14 @@ Public Class ConnectTests
                End Sub)
         Run(command)
         Return page
+    End Function
+
+    ''' <summary>Attaches the phone, the windows that come up answered in turn; their titles.</summary>
+    Private Function Attach(ByVal ParamArray answers() As Action(Of Form)) As String
+        Dim before As Integer = Dialogs.Seen.Count
+        Answer(answers)
+        Run("phone attach")
+        Return String.Join("|", Dialogs.Seen.Skip(before))
     End Function
 
     ''' <summary>Runs the command; the numbers (To) of the SMS windows it opened.</summary>
@@ -198,12 +207,44 @@ Public Class ConnectTests
         Assert.Equal("LorviLio - Phone Number|LorviLio - Phone Folder", String.Join("|", Dialogs.Seen.Skip(1)))
         Assert.Equal("SMS From +447700900123: Hello", Subjects(SMS_BACKUP))
         Assert.Equal("+447700900124 Hi", Sent())
+
+        ' Phonebook only: the number prompt alone, and the phonebook backed up, on attaching the phone.
+        phoneReg.AutoBackupSMS = False : phoneReg.AutoBackupPhonebook = True
+        PhoneContact("Bob Lee", "+447700900201")
+        Run("phone detach")
+        Assert.Equal("LorviLio - Phone Number", Attach(Dialogs.Press("OK")))
+        Assert.Equal("Bob Lee", String.Join("|", h.Folder(PHONEBOOK_BACKUP).Items.Cast(Of Outlook.ContactItem)().Select(Function(c) c.FullName)))
+
+        ' Both backups after one prompt; with sending off the SMS Outbox is left as it is.
+        phoneReg.AutoBackupSMS = True : phoneReg.AutoSendUnsentSMS = False
+        NokiaCLSettings.Phone.ReceiveSMS("+447700900125", "Again")
+        PhoneContact("Cy Day", "+447700900202")
+        Run("phone detach")
+        Run("add LorviLio/Outbox Subject=SMS Sending: Later; To=+447700900125; Body=Later")
+        Assert.Equal("LorviLio - Phone Number|LorviLio - Phone Folder", Attach(Dialogs.Press("OK"), Dialogs.Press("OK")))
+        Assert.Equal("SMS From +447700900123: Hello|SMS From +447700900125: Again", Subjects(SMS_BACKUP))
+        Assert.Equal(2, h.Folder(PHONEBOOK_BACKUP).Items.Count)
+        Assert.Equal("+447700900124 Hi", Sent())
     End Sub
 
     <Fact>
     Public Sub A2_LorviLioButtonOpensConfigurations_AnItemsButtonOpensItsTypesPage()
         Start()
         Assert.Equal("GCPanel1", OptionsPage("click LorviLio"))
+        ' The tray option ticked and kept with OK (its restart notice answered) is ticked on reopening.
+        Answer(Sub(f As Form)
+                   Dialogs.Field(Of CheckBox)(f, "GPCheckBox4").Checked = True
+                   Dialogs.Click(f, "OK")
+               End Sub, Dialogs.Press("OK"))
+        Run("click LorviLio")
+        Dim tray As Boolean
+        Dim reopened As Action(Of Form) = Sub(f As Form)
+                                              If TypeOf f Is Options Then tray = Dialogs.Field(Of CheckBox)(f, "GPCheckBox4").Checked
+                                              Dialogs.Click(f, If(TypeOf f Is Options, "Cancel", "OK"))
+                                          End Sub
+        Answer(reopened, reopened) ' the restart notice that the ticked box brings up, then the dialog
+        Run("click LorviLio")
+        Assert.True(tray)
         Dim folders() As String = {"Inbox", "Contacts", "Calendar", "Tasks"}
         Dim buttons() As String = {"SysalioMail", "SysalioContacts", "SysalioCalendar", "SysalioTasks"}
         Dim pages() As String = {"FMPanel1", "FCOPanel1", "FCAPanel1", "FTPanel1"}

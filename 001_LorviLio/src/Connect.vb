@@ -854,7 +854,7 @@ Public Class Connect
 
     Private Sub performOnPhoneConnected()
         If ftRegPhone.AutoBackupPhonebook Then
-            If ftRegPhone.AutoSendUnsentSMS Then
+            If ftRegPhone.AutoBackupSMS Then
                 backup(backupMode.all)
             Else
                 backup(backupMode.phonebook)
