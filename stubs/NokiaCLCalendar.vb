@@ -216,7 +216,17 @@ Namespace NokiaCLCalendar
     End Class
 
     Public Class TODOItem
-        Private ReadOnly note As New TODONote
+        Private ReadOnly note As TODONote
+
+        Public Sub New()
+            note = New TODONote
+        End Sub
+
+        Friend Sub New(ByVal Note As TODONote)
+            Me.note = Note
+            Type = TODOType.TODO_NOTE_OUT
+        End Sub
+
         Public Property Type As TODOType
         Public ReadOnly Property TypeProperties() As Object
             Get
@@ -227,7 +237,7 @@ Namespace NokiaCLCalendar
 
     Public Interface ITODOService
         Function GetAllUsedIds() As Integer()
-        Function ReadTodoItem(ByVal Id As Integer) As ITODONote
+        Function ReadTodoItem(ByVal Id As Integer) As TODOItem
         Function CreateTodoItem() As TODOItem
         Sub WriteTodoItem(ByVal Item As TODOItem)
         Sub UpdateTodoItem(ByVal Item As TODOItem, ByVal Id As Integer)
@@ -248,8 +258,9 @@ Namespace NokiaCLCalendar
             Return New List(Of Integer)(Notes.Keys).ToArray()
         End Function
 
-        Public Function ReadTodoItem(ByVal Id As Integer) As ITODONote Implements ITODOService.ReadTodoItem
-            Return Notes(Id)
+        ''' <summary>The note with this id, as an item whose TypeProperties it is.</summary>
+        Public Function ReadTodoItem(ByVal Id As Integer) As TODOItem Implements ITODOService.ReadTodoItem
+            Return New TODOItem(Notes(Id))
         End Function
 
         Public Function CreateTodoItem() As TODOItem Implements ITODOService.CreateTodoItem

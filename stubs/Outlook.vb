@@ -253,17 +253,19 @@ Namespace Microsoft.Office.Interop.Outlook
         End Function
 
         ''' <summary>
-        ''' The first item matching a filter of the form [Field] = "value" (case ignored); Nothing when
-        ''' none. Items without the field, and empty fields, never match.
+        ''' The first item matching a filter of the form [Field] = "value" (case ignored, the quote
+        ''' inside the value doubled); Nothing when none. Items without the field, and empty fields,
+        ''' never match.
         ''' </summary>
         Public Function Find(ByVal Filter As String) As Object
-            Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(Filter, "^\s*\[(\w+)\]\s*=\s*(""|')(.*)\2\s*$")
+            Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(Filter, "^\s*\[(\w+)\]\s*=\s*(""|')((?:(?!\2).|\2\2)*)\2\s*$")
             If Not m.Success Then Throw New ArgumentException("Cannot parse the filter " & Filter)
+            Dim value As String = m.Groups(3).Value.Replace(m.Groups(2).Value & m.Groups(2).Value, m.Groups(2).Value)
             For Each i As Object In list
                 Dim p As System.Reflection.PropertyInfo = i.GetType().GetProperty(m.Groups(1).Value)
                 If Not p Is Nothing Then
                     Dim v As String = Convert.ToString(p.GetValue(i, Nothing))
-                    If v <> "" And String.Equals(v, m.Groups(3).Value, StringComparison.OrdinalIgnoreCase) Then Return i
+                    If v <> "" And String.Equals(v, value, StringComparison.OrdinalIgnoreCase) Then Return i
                 End If
             Next
             Return Nothing

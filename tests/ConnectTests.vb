@@ -465,6 +465,16 @@ Public Class ConnectTests
         h.Outlook.COMAddIns.Item("LorviLio.Connect").Connect = True
         Assert.Equal(5, Shortcuts().Count)
         Assert.Equal("Nokia 6230", Status())
+
+        ' loaded again with the group emptied: the shortcut is added to it
+        Answer(Dialogs.Press("OK"), AddressOf Register)
+        h.Outlook.COMAddIns.Item("LorviLio.Connect").Connect = False
+        While Shortcuts().Count > 0
+            Shortcuts().Remove(1)
+        End While
+        h.Outlook.COMAddIns.Item("LorviLio.Connect").Connect = True
+        Assert.Same(h.Folder("LorviLio/Inbox"), Shortcuts().Item("LorviLio").Target)
+        Assert.Equal(1, Shortcuts().Count)
     End Sub
 
     <Fact>

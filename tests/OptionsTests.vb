@@ -104,6 +104,12 @@ Public Class OptionsTests
         Assert.Equal("User mobile number not set! | LorviLio Options", Dialogs.Last)
         Assert.Equal("Ann Lee", reg.UserName)
         Assert.Equal("0123", reg.UserMobile)
+
+        ' OK is refused the same way: the dialog stays open with what was typed.
+        Dialogs.Answer(Dialogs.Press("OK"))
+        Dialogs.Click(o, "OK")
+        Assert.True(o.Visible)
+        Assert.Equal("Bob", Txt("GCITextBox1").Text)
     End Sub
 
     <Fact>

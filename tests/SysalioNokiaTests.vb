@@ -165,6 +165,17 @@ Public Class SysalioNokiaTests
         Press("T3Button4", Dialogs.Press("Yes"))
         Assert.Equal("Are you sure you want to delete this Contact? | Confirmation", Dialogs.Last)
         Assert.Equal("Anna", Items("T3ListBox1"))
+
+        ' A phone contact with no name is listed blank; a field of a type that has no box is not shown.
+        Dim pb As New PhonebookAdapterDS3.PhonebookSuite3
+        Dim nameless As PhonebookAdapterDS3.IContact2 = pb.CreateContact()
+        nameless.AddField(PhonebookAdapterDS3.FieldType.FT_MobileNumber, "+399")
+        nameless.AddField(CType(2, PhonebookAdapterDS3.FieldType), "other")
+        pb.SetContact(0, nameless)
+        Press("T3Button1")
+        Assert.Equal("Anna|", Items("T3ListBox1"))
+        Choose("T3ListBox1", 1)
+        Assert.Equal("+399", Txt("T3TextBox8"))
     End Sub
 
     ''' <summary>Creates an entry of the calendar type (T4ComboBox1 position) with the boxes typed, as New then OK.</summary>
@@ -260,10 +271,14 @@ Public Class SysalioNokiaTests
         Assert.True(sms.SMSSend(text, "+391111"))
         Dim sent As List(Of NokiaCLMessaging.IGSMSubmit) = NokiaCLSettings.Phone.Sent
         Assert.Equal(3, sent.Count)
+        Dim reference As Byte = sent(0).UserDataHeader(3)
         For i As Integer = 0 To 2
-            Assert.Equal(New Byte() {5, 0, 3, 0, 3, CByte(i + 1)}, sent(i).UserDataHeader)
+            Assert.Equal(New Byte() {5, 0, 3, reference, 3, CByte(i + 1)}, sent(i).UserDataHeader)
             Assert.Equal(text.Substring(i * 153, If(i = 2, 94, 153)), sent(i).Message)
         Next
+        ' The next long message carries another reference, so its parts are not joined with these.
+        Assert.True(sms.SMSSend(text, "+391111"))
+        Assert.NotEqual(reference, sent(3).UserDataHeader(3))
 
         NokiaCLSettings.Phone.ReceiveSMS("+392222", text)
         NokiaCLSettings.Phone.ReceiveSMS("+393333", "short")

@@ -61,6 +61,7 @@ Public Class Connect
         On Error Resume Next
         olApp = Nothing
         olIns = Nothing
+        olItems = Nothing
         olNameSpace = Nothing
 
         ftReg = Nothing
@@ -190,6 +191,8 @@ Public Class Connect
             ' there first. This replaces whatever the user had copied.
             Clipboard.SetDataObject(myBitmap)
             mainIcon.PasteFace()
+            p.Close()
+            myBitmap.Dispose()
 
 
             cbiLorviLio = olSB.Controls.Add(Office.MsoControlType.msoControlPopup, , , , True)
@@ -342,6 +345,8 @@ Public Class Connect
         myBitmap = New Bitmap(p)
         Clipboard.SetDataObject(myBitmap)
         insIcon.PasteFace()
+        p.Close()
+        myBitmap.Dispose()
 
 
         cbiLorviLio = olSB.Controls.Add(Office.MsoControlType.msoControlPopup, , , , True)
@@ -817,8 +822,8 @@ Public Class Connect
                 ' Each removal shifts the indices, so the scan restarts after every removal. A
                 ' pass that finds no match leaves c at 1 and ends the loop. For example, three
                 ' duplicates take three removing passes and one empty pass.
+                c = 1
                 For i = 1 To obss.Count
-                    c = 1
                     obs = obss.Item(i)
                     If obs.Name = "LorviLio" Then
                         obss.Remove(i)
@@ -885,7 +890,9 @@ Public Class Connect
             Exit Sub
         Else
             alert("Sending SMS...")
-            For Each oi In ot.Items
+            ' A snapshot of the items: moving an item out of ot.Items while enumerating it would
+            ' skip the next one.
+            For Each oi In ot.Items.Cast(Of Object)().ToList()
                 If TypeOf oi Is Outlook.MailItem Then
                     Dim mails As Outlook.MailItem = DirectCast(oi, Outlook.MailItem)
                     ' Only items whose subject starts with "SMS Sending: " are sent; others stay

@@ -384,7 +384,7 @@ Partial Friend Class Form1
             Dim name As String
             For i = 0 To UBound(Me.contacts)
                 Try
-                    name = Nothing
+                    name = ""
                     ' Fields are numbered from 1. FieldIndex selects the field that ValueType and
                     ' StringValue then read, so it must be set first. If a contact has several
                     ' name fields, the last one wins.
@@ -396,7 +396,7 @@ Partial Friend Class Form1
                     Next
                     T3ListBox1.Items.Add(name)
                 Catch
-                    T3ListBox1.Items.Add(Nothing)
+                    T3ListBox1.Items.Add("")
                 End Try
             Next
 
@@ -460,6 +460,9 @@ Partial Friend Class Form1
                     box = T3TextBox13
                 Case PhonebookAdapterDS3.FieldType.FT_Email
                     box = T3TextBox14
+                Case Else
+                    ' A field of a type with no box is not shown.
+                    Continue For
             End Select
             ' Several fields of one type are joined with ";", so two mobile numbers 111 and 222
             ' show as "111;222". Save sends a box's text unchanged as one field value.

@@ -245,7 +245,7 @@ Partial Friend Class Form1
             ph.ToDoDelete(todoIndices(T5ListBox1.SelectedIndex))
             ph = Nothing
 
-            loadT5ListBox(T5ComboBox1.SelectedIndex)
+            loadT5ListBox(T5ListBox1.SelectedIndex)
 
         End If
 

@@ -374,6 +374,8 @@ Public Class SysalioNokiaContact
                     strName = "CONTACT_PHONE_NUMBER"
                 Case PhonebookAdapterDS3.FieldType.ContactWebAddress
                     strName = "CONTACT_WEB_ADDRESS"
+                Case Else
+                    strName = Nothing
             End Select
             arrDisplay(0, i - 1) = strName
             arrDisplay(1, i - 1) = Cont.StringValue

@@ -34,6 +34,9 @@ Public Class SysalioNokiaSMS
     Private WithEvents smsAdapter As NokiaCLMessaging.ShortMsgAdapter
     Private smsFolder As NokiaCLMessaging.IFolder
     Private smsMemory As NokiaCLMessaging.IMemory
+    ' The reference number of the last long message made, shared by every instance so that
+    ' consecutive long messages carry different ones.
+    Private Shared concatReference As Byte
     Public smsMemoryType As NokiaCLMessaging.ShortMessageMemory
 
 #Region "Private functions"
@@ -410,6 +413,7 @@ Public Class SysalioNokiaSMS
                 Dim parts As Integer = (Len(Message) + (160 - 7) - 1) \ (160 - 7)
                 Dim currentPart As Integer = 1
                 Dim misc(5) As Byte
+                concatReference = CByte((concatReference + 1) Mod 256)
 
                 While Len(Message) > 0
 
@@ -426,7 +430,7 @@ Public Class SysalioNokiaSMS
                     misc(1) = 0 '00 => standard SMS Concatenation 8 bits
                     misc(2) = 3 '03 => next fields length
 
-                    misc(3) = 0 'reference number of the concatenated message
+                    misc(3) = concatReference 'reference number of the concatenated message
                     ' More than 255 parts overflows the Byte conversion, and the Catch then
                     ' returns an empty array.
                     misc(4) = CType(parts, Byte)

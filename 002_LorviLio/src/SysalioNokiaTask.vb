@@ -41,7 +41,8 @@ Public Class SysalioNokiaTask
         ReDim Indices(tmpInd)
 
         For i = 0 To tmpInd
-            ToDos(i) = todoServ.ReadTodoItem(indexes(i))
+            pITodoItem = todoServ.ReadTodoItem(indexes(i))
+            ToDos(i) = pITodoItem.TypeProperties
             Indices(i) = indexes(i)
         Next
 

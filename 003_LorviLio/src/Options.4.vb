@@ -94,12 +94,11 @@ Partial Public Class Options
     End Sub
 
     ''' <summary>
-    ''' The OK button saves the visible page and then closes. The return value of the page's apply
-    ''' function is not used, so the dialog closes even when validation fails.
+    ''' The OK button saves the visible page and then closes. When the page's validation fails,
+    ''' the dialog stays open with the values entered.
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        apply()
-        Me.Close()
+        If apply() Then Me.Close()
     End Sub
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -115,32 +114,33 @@ Partial Public Class Options
     End Sub
 
     ''' <summary>
-    ''' Writes only the page that is currently visible. Edits made on a page and left without
-    ''' applying are not stored, because selecting another node reloads from storage when the page
-    ''' is shown again.
+    ''' Writes only the page that is currently visible, and returns False when that page's
+    ''' validation fails. Edits made on a page and left without applying are not stored, because
+    ''' selecting another node reloads from storage when the page is shown again.
     ''' </summary>
-    Private Sub apply()
+    Private Function apply() As Boolean
+        apply = True
         Dim c As Control
         For Each c In Me.Controls
             If TypeOf c Is Panel Then
                 If c.Visible Then
                     Select Case c.Name
                         Case "GPRPanel1"
-                            applyCustomerInfo()
+                            apply = applyCustomerInfo()
                         Case "GCPanel1"
-                            applyGeneralPreferences()
+                            apply = applyGeneralPreferences()
                         Case "GPPanel1"
-                            applyPhonePreferences()
+                            apply = applyPhonePreferences()
                         Case "FMPanel1"
-                            applySysalioMail()
+                            apply = applySysalioMail()
                         Case "FMNPanel1"
-                            applySysalioMailNotification()
+                            apply = applySysalioMailNotification()
                         Case "FCOPanel1"
-                            applySysalioContacts()
+                            apply = applySysalioContacts()
                         Case "FCAPanel1"
-                            applySysalioCalendar()
+                            apply = applySysalioCalendar()
                         Case "FTPanel1"
-                            applySysalioTasks()
+                            apply = applySysalioTasks()
                         Case Else
                     End Select
                     ' Stops at the first visible panel. That is the only one, given the
@@ -150,7 +150,7 @@ Partial Public Class Options
             End If
         Next
         c = Nothing
-    End Sub
+    End Function
 
     ''' <summary>
     ''' Selects the tree node for a page. This raises AfterSelect, which loads and shows that page.

@@ -25,6 +25,8 @@ Module basSMS
 		If (Len(inputField) = 0) And (inputMode = searchContactMode.searchByMobileNumber) And (outputMode = searchContactMode.outputAsContactName) Then
 			Return Nothing
 		End If
+    ' The value goes into Find filters between double quotes, so a double quote in it is doubled.
+    If Not inputField Is Nothing Then inputField = inputField.Replace("""", """""")
     Dim f As Microsoft.Office.Interop.Outlook.MAPIFolder
     Dim i As Microsoft.Office.Interop.Outlook.ContactItem
 
