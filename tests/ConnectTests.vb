@@ -1,6 +1,6 @@
-' Jobs A1-A14 of the LorviLio add-in as a user runs them: the real Connect loaded by the example host
+' The LorviLio add-in as a user runs it: the real Connect loaded by the example host
 ' (LorviLio.Host) into the stand-in Outlook, its buttons clicked, items added, opened, saved and sent,
-' the phone stand-in acting as the phone; then the rules those jobs rest on.
+' the phone stand-in acting as the phone; then the rules beneath that use.
 Imports Outlook = Microsoft.Office.Interop.Outlook
 Imports Office = Microsoft.Office.Core
 
@@ -146,10 +146,10 @@ Public Class ConnectTests
     End Sub
 
 #End Region
-#Region "Jobs A1-A14"
+#Region "What the user does"
 
     <Fact>
-    Public Sub A1_FirstStart_StampsTrialWritesDefaults_BuildsFoldersShortcutAndToolbar()
+    Public Sub FirstStart_StampsTrialWritesDefaults_BuildsFoldersShortcutAndToolbar()
         Dim daysLeft As String = Nothing
         Answer(Sub(f As Form)
                    daysLeft = Dialogs.Field(Of Label)(f, "lblDaysLeft").Text
@@ -180,7 +180,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub A1_ExpiredTrialIsRefused_CancelUnloadsTheAddIn()
+    Public Sub ExpiredTrialIsRefused_CancelUnloadsTheAddIn()
         reg.RegistryInitialise(1)
         reg.GetType().GetProperty("setProductTrialDate", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(reg, Now.AddDays(-31), Nothing)
         Answer(Sub(f As Form)
@@ -195,7 +195,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub A1_StartWithAPhone_RunsTheBackupAndSendingThatThePhonePageAsks()
+    Public Sub StartWithAPhone_RunsTheBackupAndSendingThatThePhonePageAsks()
         reg.RegistryInitialise(1)
         phoneReg.AutoBackupSMS = True ' sending unsent SMS is on by default
         NokiaCLSettings.Phone.ReceiveSMS("+447700900123", "Hello")
@@ -228,7 +228,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub A2_LorviLioButtonOpensConfigurations_AnItemsButtonOpensItsTypesPage()
+    Public Sub LorviLioButtonOpensConfigurations_AnItemsButtonOpensItsTypesPage()
         Start()
         Assert.Equal("GCPanel1", OptionsPage("click LorviLio"))
         ' The tray option ticked and kept with OK (its restart notice answered) is ticked on reopening.
@@ -256,7 +256,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub A3_CreateNewSMS_OpensABlankSMS_SentOnceSaved()
+    Public Sub CreateNewSMS_OpensABlankSMS_SentOnceSaved()
         Start()
         Run("click Create New SMS")
         Dim sms As Outlook.MailItem = h.Outlook.ActiveInspector.CurrentItem
@@ -270,7 +270,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub A4_SendUnsentSMS_SendsOnlySMSSendingItems_FilingThemAsSent()
+    Public Sub SendUnsentSMS_SendsOnlySMSSendingItems_FilingThemAsSent()
         Start()
         phoneReg.AutoSendUnsentSMS = False
         Run("phone detach")
@@ -286,7 +286,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub A5_SendAsSMS_OpensAnSMSOfTheFieldsChosenForTheItemsType()
+    Public Sub SendAsSMS_OpensAnSMSOfTheFieldsChosenForTheItemsType()
         Start()
         Run("add Inbox Subject=Hi; Body=See you at 5")
         Run("add Contacts FullName=Bob Lee; MobileTelephoneNumber=+447700900123")
@@ -306,7 +306,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub A6_ReplyAndReplyAllAsSMS_AddressTheMobilesTheContactsHold()
+    Public Sub ReplyAndReplyAllAsSMS_AddressTheMobilesTheContactsHold()
         Start()
         Run("add Contacts FullName=Bob; Email1Address=bob@x.com; MobileTelephoneNumber=+447700900123")
         Run("add Contacts FullName=Cy; Email1Address=cy@x.com; MobileTelephoneNumber=+447700900124")
@@ -319,7 +319,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub A7_SendingAMail_TextsTheNotificationToEachRecipientWithAMobile()
+    Public Sub SendingAMail_TextsTheNotificationToEachRecipientWithAMobile()
         Start()
         Run("add Contacts FullName=Bob; Email1Address=bob@x.com; MobileTelephoneNumber=+447700900123")
         Run("add Drafts Subject=Report; To=bob@x.com; CC=cy@x.com")
@@ -331,7 +331,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub A8_ReceivedSMS_StoredUnreadInTheSMSInbox_SenderNamedByTheContacts()
+    Public Sub ReceivedSMS_StoredUnreadInTheSMSInbox_SenderNamedByTheContacts()
         Start()
         Run("add Contacts FullName=Bob; MobileTelephoneNumber=+447700900123")
         Run("phone sms +447700900123 Hello from Bob")
@@ -342,7 +342,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub A9_SendToPhone_MailIntoThePhonesLorviLioFolder_ContactIntoItsPhonebook()
+    Public Sub SendToPhone_MailIntoThePhonesLorviLioFolder_ContactIntoItsPhonebook()
         Start()
         Run("add Inbox Subject=Hi; Body=Meet at 5")
         Run("add Contacts FullName=Bob; MobileTelephoneNumber=+447700900123")
@@ -359,7 +359,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub A10_BackupSMS_CopiesThePhoneFolderIntoTheBackupFolder()
+    Public Sub BackupSMS_CopiesThePhoneFolderIntoTheBackupFolder()
         Start()
         Run("phone sms +447700900123 Hello")
         Dim offered As String = Nothing
@@ -374,7 +374,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub A11_BackupPhonebook_CopiesThePhoneContactsIntoAContactsFolder()
+    Public Sub BackupPhonebook_CopiesThePhoneContactsIntoAContactsFolder()
         Start()
         PhoneContact("Bob", "+447700900123")
         Answer(Dialogs.Type("+447700900555"))
@@ -386,7 +386,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub A12_SynchronisePhone_MakesBothBackupsAfterOnePrompt()
+    Public Sub SynchronisePhone_MakesBothBackupsAfterOnePrompt()
         Start()
         Run("phone sms +447700900123 Hello")
         PhoneContact("Bob", "+447700900123")
@@ -399,7 +399,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub A13_PhoneEvents_UpdateTheStatusBoxAndAlert_AsConfigurationsAsk()
+    Public Sub PhoneEvents_UpdateTheStatusBoxAndAlert_AsConfigurationsAsk()
         Start()
         Assert.Equal("Phone Disconnected", Alert("phone detach"))
         Assert.Equal("Disconnected", Status())
@@ -423,7 +423,7 @@ Public Class ConnectTests
     End Sub
 
     <Fact>
-    Public Sub A14_Quit_RemovesTheToolbarSaysSoAndStopsListening()
+    Public Sub Quit_RemovesTheToolbarSaysSoAndStopsListening()
         Start()
         Answer(Dialogs.Press("OK"))
         Assert.False(h.Execute("quit"))
@@ -434,7 +434,7 @@ Public Class ConnectTests
     End Sub
 
 #End Region
-#Region "Rules beneath the jobs"
+#Region "Rules beneath"
 
     <Fact>
     Public Sub FailedSend_LeavesALorviLioSystemMessage_TheSMSStillFiledAsSent()

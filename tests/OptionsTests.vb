@@ -1,4 +1,4 @@
-' Job A2, the Options dialog, opened as the add-in opens it (New Options, ShowNode(page), shown), then
+' The Options dialog, opened as the add-in opens it (New Options, ShowNode(page), shown), then
 ' the settings rules beneath it in SysalioRegistry: first run, delete, reset, registration and trial.
 Friend Module RegistryState
     Friend Const SETTINGS_KEY As String = "Software\SysalioTelecom\LorviLio"

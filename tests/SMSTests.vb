@@ -1,4 +1,4 @@
-' The rules that the SMS jobs (A3-A8, A10, A11) rest on, run through SysalioSMS and SysalioSMSGeneral
+' The rules that sending, replying, notifying, receiving and backing up SMS rest on, run through SysalioSMS and SysalioSMSGeneral
 ' on the Outlook stand-in's store: the text each Show* setting gives, the numbers taken from the
 ' contacts (basSMS's searches), the notification, a received SMS, and the LorviLio folder tree.
 Imports Outlook = Microsoft.Office.Interop.Outlook

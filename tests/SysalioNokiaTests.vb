@@ -1,5 +1,5 @@
-' Jobs N1-N5: the SysalioNokia window (Form1) driven through its controls on the in-memory phone,
-' then the rules of the Sysalio phone classes those jobs rest on.
+' The SysalioNokia window (Form1) driven through its controls on the in-memory phone,
+' then the rules of the Sysalio phone classes beneath it.
 Public Class SysalioNokiaTests
     Implements IDisposable
 
@@ -62,10 +62,10 @@ Public Class SysalioNokiaTests
 
 #End Region
 
-#Region " Jobs "
+#Region " The window "
 
     <Fact>
-    Public Sub N1_GeneralTabShowsModelAndFollowsConnectionAndCalls()
+    Public Sub GeneralTabShowsModelAndFollowsConnectionAndCalls()
         Open()
         Assert.Equal("Nokia 6230 / Connected / Ready", Status())
         NokiaCLSettings.Phone.Ring("+391234567")
@@ -87,7 +87,7 @@ Public Class SysalioNokiaTests
     End Sub
 
     <Fact>
-    Public Sub N2_SmsTabCreatesFolderSavesSendsDeletesAndLogsArrivals()
+    Public Sub SmsTabCreatesFolderSavesSendsDeletesAndLogsArrivals()
         Open(1)
         Assert.Equal("Inbox|Outbox|Sent items|Archive|Templates", Items("T2ComboBox1"))
         Assert.Equal("150", Txt("T2TextBox9"))
@@ -130,7 +130,7 @@ Public Class SysalioNokiaTests
     End Sub
 
     <Fact>
-    Public Sub N3_ContactsTabCreatesEditsDeletesAndAllowsFiveNumberBoxes()
+    Public Sub ContactsTabCreatesEditsDeletesAndAllowsFiveNumberBoxes()
         Open(2)
         Assert.Equal("0 Items", Txt("T3Label1"))
         Press("T3Button2")
@@ -187,7 +187,7 @@ Public Class SysalioNokiaTests
     End Sub
 
     <Fact>
-    Public Sub N4_CalendarTabCreatesEachTypeRefusesWrongDatesEditsAndDeletes()
+    Public Sub CalendarTabCreatesEachTypeRefusesWrongDatesEditsAndDeletes()
         Open(3)
         Const D1 As String = "2024-05-01 09:00", D2 As String = "2024-05-02 10:00"
         NewEntry(0, "T4TextBox2", D1, "T4TextBox5", D2, "T4TextBox10", "Ann", "T4TextBox18", "1980")
@@ -223,7 +223,7 @@ Public Class SysalioNokiaTests
     End Sub
 
     <Fact>
-    Public Sub N5_ToDoTabCreatesWithPriorityEditsAndDeletes()
+    Public Sub ToDoTabCreatesWithPriorityEditsAndDeletes()
         Open(4)
         Assert.Equal("0 Items", Txt("T5Label1"))
         Press("T5Button2")
