@@ -82,24 +82,24 @@ Public Class SysalioNokiaSMS
 
     Public Function FolderRetrieveAll() As String(,)
         Dim FolderIndexes() As Integer
-        Dim FoldeNames() As String
+        Dim FolderNames() As String
         Dim ret(,) As String
         Try
-            Dim OFolderIndexes As Object, OFoldeNames As Object
+            Dim OFolderIndexes As Object, OFolderNames As Object
             ' ReadFolders returns Variant arrays through ByRef Objects, and these are converted to
             ' typed arrays. Row 0 holds each index as text and row 1 the name in the same column.
             ' For example, folders 3 and 4 give ret(0,0)="3", ret(1,0) its name, and ret(0,1)="4".
-            smsFolder.ReadFolders(OFolderIndexes, OFoldeNames)
+            smsFolder.ReadFolders(OFolderIndexes, OFolderNames)
             FolderIndexes = OFolderIndexes
-            FoldeNames = OFoldeNames
+            FolderNames = OFolderNames
             OFolderIndexes = Nothing
-            OFoldeNames = Nothing
+            OFolderNames = Nothing
 
             ReDim ret(1, FolderIndexes.GetUpperBound(0))
 
             For i As Integer = 0 To FolderIndexes.GetUpperBound(0)
                 ret(0, i) = FolderIndexes(i).ToString
-                ret(1, i) = FoldeNames(i)
+                ret(1, i) = FolderNames(i)
             Next
         Catch
             ' On failure the result is 2 by 0, not Nothing, so callers can loop to
@@ -107,7 +107,7 @@ Public Class SysalioNokiaSMS
             ReDim ret(1, -1)
         End Try
         FolderIndexes = Nothing
-        FoldeNames = Nothing
+        FolderNames = Nothing
         Return ret
     End Function
 
@@ -128,7 +128,7 @@ Public Class SysalioNokiaSMS
         '   crealo e torna il suo indice
 
         Dim FolderIndexes() As Integer
-        Dim FoldeNames() As String
+        Dim FolderNames() As String
         Dim output As Byte = 0
 
         Try
@@ -140,13 +140,13 @@ Public Class SysalioNokiaSMS
                 ' phone gave it.
                 smsFolder.ReadFolders(OFolderIndexes, OFolderNames)
                 FolderIndexes = OFolderIndexes
-                FoldeNames = OFolderNames
+                FolderNames = OFolderNames
 
                 OFolderIndexes = Nothing
                 OFolderNames = Nothing
                 ' Searching from the end returns the last folder with that name if names repeat.
-                For index As Integer = FoldeNames.GetUpperBound(0) To 0 Step -1
-                    If FoldeNames(index) = FolderName Then
+                For index As Integer = FolderNames.GetUpperBound(0) To 0 Step -1
+                    If FolderNames(index) = FolderName Then
                         ' An index above 255 cannot become a Byte. The conversion throws and 0 is
                         ' returned, the same as any other failure.
                         Return FolderIndexes(index)
