@@ -393,7 +393,7 @@ Public Class SysalioNokiaSMS
             pIGSMParameters = smsMemory.GetParameters(NokiaCLMessaging.ParametersType.GSM_PARAM_OUT, 1)
             ' Len counts Nothing as 0, so an empty or Nothing message becomes one part with empty
             ' text.
-            If Len(Message) <= 160 Then
+            If Len(Message) <= NonConcatenatedLength Then
                 pIShortMessageItem = New NokiaCLMessaging.ShortMessageItem
                 pIShortMessageItem.Type = NokiaCLMessaging.ShortMessageType.SMS_SUBMIT_OUT
                 pITypeProperties = pIShortMessageItem.TypeProperties()
@@ -410,7 +410,7 @@ Public Class SysalioNokiaSMS
                 ' With data coding scheme 0 (GSM 7-bit), the six header bytes take the room of
                 ' seven characters, leaving 153 per part. This computes ceiling(length / 153): 400
                 ' characters give (400 + 152) \ 153 = 3 parts of 153, 153 and 94.
-                Dim parts As Integer = (Len(Message) + (160 - 7) - 1) \ (160 - 7)
+                Dim parts As Integer = (Len(Message) + ConcatenatedLength - 1) \ ConcatenatedLength
                 Dim currentPart As Integer = 1
                 Dim misc(5) As Byte
                 concatReference = CByte((concatReference + 1) Mod 256)
@@ -438,9 +438,9 @@ Public Class SysalioNokiaSMS
 
                     pITypeProperties.UserDataHeader = misc
 
-                    If Message.Length > 153 Then
-                        pITypeProperties.Message = Message.Substring(0, 153)
-                        Message = Message.Substring(153)
+                    If Message.Length > ConcatenatedLength Then
+                        pITypeProperties.Message = Message.Substring(0, ConcatenatedLength)
+                        Message = Message.Substring(ConcatenatedLength)
                     Else
                         pITypeProperties.Message = Message
                         ' Setting Message to Nothing ends the loop, since Len(Nothing) is 0.
