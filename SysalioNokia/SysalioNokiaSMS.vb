@@ -190,14 +190,14 @@ Public Class SysalioNokiaSMS
         Dim Headers(6) As Byte
 
         Dim intCurrentCount As Integer = 0
-        Dim AFDAGruppi() As String = Nothing
+        Dim groups() As String = Nothing
 
         Dim ShortMsgs() As Integer
         Dim pIShortMessageItem As NokiaCLMessaging.ShortMessageItem
         Dim pShortMessageItemStatus As NokiaCLMessaging.ShortMessageLocationStatus
         Dim tmpK As Byte
         Dim tmpStr As String
-        Dim i, j, fixedPart, ngrams, currentPart As Integer
+        Dim i, j, totalParts, reference, currentPart As Integer
         Dim intValues(,) As Integer = Nothing
 
         ' Read and unread messages are gathered in separate passes. Parts of one long message in
@@ -240,16 +240,16 @@ Public Class SysalioNokiaSMS
                                 intValues(3, readLocation) = Headers(5)
                                 readLocation += 1
                             Catch
-                                ReDim Preserve AFDAGruppi(intCurrentCount)
-                                AFDAGruppi(intCurrentCount) = ShortMsgs(JJ).ToString
+                                ReDim Preserve groups(intCurrentCount)
+                                groups(intCurrentCount) = ShortMsgs(JJ).ToString
                                 intCurrentCount += 1
                             End Try
                         ElseIf pIShortMessageItem.Type = NokiaCLMessaging.ShortMessageType.SMS_SUBMIT_OUT Then
                             ' SMS_SUBMIT_OUT items are always listed as single locations, even
                             ' when they carry a concatenation header. Other types are skipped
                             ' entirely.
-                            ReDim Preserve AFDAGruppi(intCurrentCount)
-                            AFDAGruppi(intCurrentCount) = ShortMsgs(JJ).ToString
+                            ReDim Preserve groups(intCurrentCount)
+                            groups(intCurrentCount) = ShortMsgs(JJ).ToString
                             intCurrentCount += 1
                         End If
 
@@ -265,20 +265,20 @@ Public Class SysalioNokiaSMS
                     ' A value of -1 marks a row already placed in a group. This assumes no
                     ' location is -1.
                     If intValues(0, i) <> -1 Then
-                        ngrams = intValues(1, i)
+                        reference = intValues(1, i)
 
                         tmpStr = Nothing
-                        fixedPart = intValues(2, i)
+                        totalParts = intValues(2, i)
 
                         ' Parts are looked up by number, from 1 to the total in the header, each
                         ' time taking the first unclaimed row with the same reference. Missing
                         ' parts are skipped, so the list can be shorter than the total. Example:
                         ' locations 4 (no header), 7 (reference 12, part 2 of 2) and 9 (part 1 of
                         ' 2) give "4" and "9,7".
-                        For currentPart = 1 To fixedPart
+                        For currentPart = 1 To totalParts
                             For j = 0 To intValues.GetUpperBound(1)
                                 If intValues(0, j) <> -1 Then
-                                    If intValues(1, j) = ngrams Then
+                                    If intValues(1, j) = reference Then
                                         If intValues(3, j) = currentPart Then
                                             If Len(tmpStr) = 0 Then
                                                 tmpStr = intValues(0, j).ToString
@@ -293,8 +293,8 @@ Public Class SysalioNokiaSMS
                             Next j
                         Next currentPart
 
-                        ReDim Preserve AFDAGruppi(intCurrentCount)
-                        AFDAGruppi(intCurrentCount) = tmpStr
+                        ReDim Preserve groups(intCurrentCount)
+                        groups(intCurrentCount) = tmpStr
                         intCurrentCount += 1
                         ' The row being processed is marked even if its own part number was not
                         ' reached.
@@ -311,7 +311,7 @@ Public Class SysalioNokiaSMS
         Headers = Nothing
         pIShortMessageItem = Nothing
         ' This is Nothing when no message was found in either pass.
-        Return AFDAGruppi
+        Return groups
     End Function
 
     ' Precondizioni:  Index invoca un sms valido
@@ -343,18 +343,18 @@ Public Class SysalioNokiaSMS
         Dim pITypeProperties As NokiaCLMessaging.IGSMDeliver
         Dim pIShortMessageItem As NokiaCLMessaging.ShortMessageItem
         Dim pITypeProperties2 As NokiaCLMessaging.IGSMSubmit
-        Dim i2 As Integer
+        Dim i As Integer
         Try
             output(0) = Nothing
             output(1) = Nothing
             ShortMsgsRead = Split(Index, ",")
-            For i2 = 0 To ShortMsgsRead.GetUpperBound(0)
+            For i = 0 To ShortMsgsRead.GetUpperBound(0)
                 ' Empty entries, such as those from a trailing comma, are skipped.
-                If ShortMsgsRead(i2).Length = 0 Then Continue For
+                If ShortMsgsRead(i).Length = 0 Then Continue For
                 ' Texts are appended in list order, which is part order for lists built by
                 ' SMSRetrieveIndices. The address kept is the one of the last part read. An error
                 ' midway returns what was read so far.
-                pIShortMessageItem = smsAdapter.ReadSMS(smsMemoryType, Folder, ShortMsgsRead(i2))
+                pIShortMessageItem = smsAdapter.ReadSMS(smsMemoryType, Folder, ShortMsgsRead(i))
                 If pIShortMessageItem.Type = NokiaCLMessaging.ShortMessageType.SMS_DELIVER_OUT Then
                     pITypeProperties = pIShortMessageItem.TypeProperties
                     output(0) = pITypeProperties.OriginatorAddress()
@@ -370,7 +370,7 @@ Public Class SysalioNokiaSMS
                     End Try
                     output(1) = output(1) & pITypeProperties2.Message()
                 End If
-            Next i2
+            Next i
         Catch
         End Try
 
@@ -412,7 +412,7 @@ Public Class SysalioNokiaSMS
                 ' characters give (400 + 152) \ 153 = 3 parts of 153, 153 and 94.
                 Dim parts As Integer = (Len(Message) + ConcatenatedLength - 1) \ ConcatenatedLength
                 Dim currentPart As Integer = 1
-                Dim misc(5) As Byte
+                Dim userDataHeader(5) As Byte
                 concatReference = CByte((concatReference + 1) Mod 256)
 
                 While Len(Message) > 0
@@ -425,18 +425,18 @@ Public Class SysalioNokiaSMS
                     pITypeProperties.DataCodingScheme = 0
                     pITypeProperties.ValidityPeriodRelative = 255
 
-                    ' misc(0) is the header length, counting the five bytes after it.
-                    misc(0) = 5
-                    misc(1) = 0 '00 => standard SMS Concatenation 8 bits
-                    misc(2) = 3 '03 => next fields length
+                    ' userDataHeader(0) is the header length, counting the five bytes after it.
+                    userDataHeader(0) = 5
+                    userDataHeader(1) = 0 '00 => standard SMS Concatenation 8 bits
+                    userDataHeader(2) = 3 '03 => next fields length
 
-                    misc(3) = concatReference 'reference number of the concatenated message
+                    userDataHeader(3) = concatReference 'reference number of the concatenated message
                     ' More than 255 parts overflows the Byte conversion, and the Catch then
                     ' returns an empty array.
-                    misc(4) = CType(parts, Byte)
-                    misc(5) = CType(currentPart, Byte)
+                    userDataHeader(4) = CType(parts, Byte)
+                    userDataHeader(5) = CType(currentPart, Byte)
 
-                    pITypeProperties.UserDataHeader = misc
+                    pITypeProperties.UserDataHeader = userDataHeader
 
                     If Message.Length > ConcatenatedLength Then
                         pITypeProperties.Message = Message.Substring(0, ConcatenatedLength)
@@ -452,7 +452,7 @@ Public Class SysalioNokiaSMS
 
                     currentPart += 1
                 End While
-                misc = Nothing
+                userDataHeader = Nothing
             End If
         Catch
             ' Failure returns an empty array rather than Nothing, so callers' loops run zero
@@ -475,8 +475,8 @@ Public Class SysalioNokiaSMS
             Dim SubmitList() As NokiaCLMessaging.IGSMSubmit = SMSGenerateSubmit(Message)
             ' Parts are saved one by one, so a failure after the first leaves earlier parts saved
             ' and returns False. An empty part list saves nothing and still returns True.
-            For i2 As Integer = 0 To SubmitList.GetUpperBound(0)
-                smsAdapter.SaveSMS(smsMemoryType, Folder, 0, SubmitList(i2))
+            For i As Integer = 0 To SubmitList.GetUpperBound(0)
+                smsAdapter.SaveSMS(smsMemoryType, Folder, 0, SubmitList(i))
             Next
             Return True
         Catch
