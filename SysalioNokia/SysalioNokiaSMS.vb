@@ -129,7 +129,6 @@ Public Class SysalioNokiaSMS
 
         Dim FolderIndexes() As Integer
         Dim FolderNames() As String
-        Dim output As Byte = 0
 
         Try
             Do
