@@ -27,20 +27,20 @@ Public Class SysalioNokiaTask
     Public Sub ToDoRetrieveAll(ByRef ToDos() As ITODONote, ByRef Indices() As Integer)
         Dim pITodoItem As TODOItem
         Dim i As Integer
-        Dim tmpInd As Integer
+        Dim lastIndex As Integer
         ' Errors from the service are not caught in this method and reach the caller.
         Dim indexes() As Integer = todoServ.GetAllUsedIds
 
         ' An empty id list gives UBound -1, so both arrays come back empty.
-        tmpInd = UBound(indexes)
+        lastIndex = UBound(indexes)
 
         ToDos = Nothing
         Indices = Nothing
 
-        ReDim ToDos(tmpInd)
-        ReDim Indices(tmpInd)
+        ReDim ToDos(lastIndex)
+        ReDim Indices(lastIndex)
 
-        For i = 0 To tmpInd
+        For i = 0 To lastIndex
             pITodoItem = todoServ.ReadTodoItem(indexes(i))
             ToDos(i) = pITodoItem.TypeProperties
             Indices(i) = indexes(i)
@@ -61,7 +61,7 @@ Public Class SysalioNokiaTask
         Dim pITodoNote As ITODONote
 
         Try
-            pITodoItem = CType(todoServ.CreateTodoItem(), TODOItem)
+            pITodoItem = todoServ.CreateTodoItem()
             pITodoItem.Type = TODOType.TODO_NOTE_OUT
             pITodoNote = pITodoItem.TypeProperties
             pITodoNote.TodoNote = Note
