@@ -13,32 +13,30 @@ Public Class SysalioNokiaCalendar
     ''' <param name="Indices">The corresponding index of the calendar object.</param>
     Public Sub CalendarRetrieveAll(ByVal Type As NokiaCLCalendar.CalendarType, ByRef Calendar() As Object, ByRef Indices() As Integer)
         Dim iLoop As Integer
-        Dim data As Object
         Dim itm As NokiaCLCalendar.CalendarItem
-        Dim u() As Integer
-        Dim un As Integer
-        ' An empty id list gives un = -1, so both output arrays come back with zero elements.
-        u = calnServ.GetAllUsedIds(Type)
-        un = UBound(u)
+        Dim ids() As Integer
+        Dim lastIndex As Integer
+        ' An empty id list gives lastIndex = -1, so both output arrays come back with zero elements.
+        ids = calnServ.GetAllUsedIds(Type)
+        lastIndex = UBound(ids)
         Indices = Nothing
-        ReDim Indices(0 To un)
-        For iLoop = 0 To un
-            Indices(iLoop) = u(iLoop)
+        ReDim Indices(0 To lastIndex)
+        For iLoop = 0 To lastIndex
+            Indices(iLoop) = ids(iLoop)
         Next iLoop
         ' Calendar has the same bounds as Indices, so position iLoop pairs an item with the id in
         ' Indices(iLoop).
         Calendar = Nothing
-        ReDim Calendar(0 To un)
-        For iLoop = 0 To un
+        ReDim Calendar(0 To lastIndex)
+        For iLoop = 0 To lastIndex
             ' Each read has its own Try, so one unreadable item leaves Nothing in its slot and the
             ' loop goes on to the next id.
             Try
-                itm = calnServ.ReadCalendarItem(u(iLoop))
+                itm = calnServ.ReadCalendarItem(ids(iLoop))
                 ' Items of other types keep their slot as Nothing, so callers must skip Nothing
                 ' entries rather than assume every id matched Type.
                 If itm.Type = Type Then
-                    data = itm.TypeProperties
-                    Calendar(iLoop) = data
+                    Calendar(iLoop) = itm.TypeProperties
                 Else
                     Calendar(iLoop) = Nothing
                 End If
@@ -46,10 +44,8 @@ Public Class SysalioNokiaCalendar
                 Calendar(iLoop) = Nothing
             End Try
         Next iLoop
-        u = Nothing
-        u = Nothing
+        ids = Nothing
         itm = Nothing
-        data = Nothing
     End Sub
     ''' <summary>
     ''' Write a calendar item to the phone
@@ -88,18 +84,18 @@ Public Class SysalioNokiaCalendar
                     objItemM = Birthday
                     Birthday = Nothing
                 Case NokiaCLCalendar.CalendarType.calendartypeCalltoInternational
-                    Dim call2 As NokiaCLCalendar.ICalendarCallTo
-                    call2 = objItem.TypeProperties
-                    call2.AlarmTime = Field(0)
-                    call2.AlarmType = Field(1)
-                    call2.CallDate = Field(2)
-                    call2.Name = Field(3)
-                    call2.Number = Field(4)
-                    call2.Priority = Field(5)
-                    call2.Recurrence = Field(6)
-                    call2.Secrecy = Field(7)
-                    objItemM = call2
-                    call2 = Nothing
+                    Dim callTo As NokiaCLCalendar.ICalendarCallTo
+                    callTo = objItem.TypeProperties
+                    callTo.AlarmTime = Field(0)
+                    callTo.AlarmType = Field(1)
+                    callTo.CallDate = Field(2)
+                    callTo.Name = Field(3)
+                    callTo.Number = Field(4)
+                    callTo.Priority = Field(5)
+                    callTo.Recurrence = Field(6)
+                    callTo.Secrecy = Field(7)
+                    objItemM = callTo
+                    callTo = Nothing
                 Case NokiaCLCalendar.CalendarType.calendartypeMeeting
                     Dim meet As NokiaCLCalendar.ICalendarMeeting
                     meet = objItem.TypeProperties
