@@ -473,7 +473,7 @@ Public Class SysalioNokiaContact
     Private Function nokiaToOutlook(ByVal cont As PhonebookAdapterDS3.IContact2) As Outlook.ContactItem
         Dim olCont As Outlook.ContactItem
         Dim stnbr As String
-        Dim hmnbr As String
+        Dim phnbr As String
         Dim mbnbr As String
         Dim bsnbr As String
         Dim i As Integer
@@ -510,7 +510,7 @@ Public Class SysalioNokiaContact
                         ' type appears twice, the later field wins.
                         mbnbr = cont.StringValue
                     Case PhonebookAdapterDS3.FieldType.ContactPhoneNumber
-                        hmnbr = cont.StringValue
+                        phnbr = cont.StringValue
                     Case PhonebookAdapterDS3.FieldType.ContactStandardNumber
                         stnbr = cont.StringValue
                 End Select
@@ -521,11 +521,11 @@ Public Class SysalioNokiaContact
         ' then mobile, joined with ";". For example, standard "123" and mobile "456" give
         ' "123;456".
         If Len(stnbr) Then bsnbr = stnbr
-        If Len(hmnbr) Then
+        If Len(phnbr) Then
             If Len(bsnbr) = 0 Then
-                bsnbr = hmnbr
+                bsnbr = phnbr
             Else
-                bsnbr = bsnbr & ";" & hmnbr
+                bsnbr = bsnbr & ";" & phnbr
             End If
         End If
         If Len(mbnbr) Then
