@@ -149,7 +149,7 @@ Public Class SysalioNokiaPhone
     ' Precondizioni:  Nessuna
     ' Postcondizioni: Gestisce l'arrivo di una chiamata
 
-    Private Sub callNotify_CallInComing(ByVal pICallItem As CallItem) _
+    Private Sub callNotify_CallIncoming(ByVal pICallItem As CallItem) _
         Handles callNotify.CallIncoming
         ' The event is raised before the flag is set, so CallIncoming handlers still see
         ' HasCallIncoming as False.
