@@ -347,7 +347,7 @@ Partial Friend Class Form1
         refreshT2Combo(Me.T2ComboBox1.SelectedIndex)
     End Sub
 
-    Private Sub ftn_SMSReceived(ByVal msg As String, ByVal sender As String) Handles ftnsms.SMSReceived
+    Private Sub ftnsms_SMSReceived(ByVal msg As String, ByVal sender As String) Handles ftnsms.SMSReceived
         T2TextBox8.Text = T2TextBox8.Text + vbCrLf + "Message Received From: " + sender + vbCrLf + "Message: " + vbCrLf + msg
         refreshT2Combo(Me.T2ComboBox1.SelectedIndex)
         showSMSMemory()
