@@ -237,8 +237,7 @@ Partial Friend Class Form1
             Exit Sub
         End If
 
-        ' 6 is the Yes result.
-        If MsgBox("Are you sure you want to delete this ToDo?", vbYesNo + vbExclamation, "Confirmation") = 6 Then
+        If MsgBox("Are you sure you want to delete this ToDo?", vbYesNo + vbExclamation, "Confirmation") = MsgBoxResult.Yes Then
 
             Dim ph As New SysalioNokiaTask
             ' Deletes by the phone-side index, not by list position.
