@@ -637,7 +637,6 @@ Partial Friend Class Form1
             result = ftnCalendar.CalendarCreate(calnType, params, False, 0)
         End If
         params = Nothing
-        params = Nothing
         ftnCalendar = Nothing
 
         ' Only a successful save reloads the list and leaves edit mode. On failure the form stays

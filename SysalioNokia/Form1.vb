@@ -76,18 +76,13 @@ Partial Class Form1
         smsIDs = Nothing
 
         contacts = Nothing
-        contacts = Nothing
 
-        calendar = Nothing
         calendar = Nothing
 
         calendarIndices = Nothing
-        calendarIndices = Nothing
 
         todo = Nothing
-        todo = Nothing
 
-        todoIndices = Nothing
         todoIndices = Nothing
 
     End Sub
