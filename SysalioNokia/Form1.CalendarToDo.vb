@@ -160,10 +160,10 @@ Partial Friend Class Form1
 
         Me.Text = WaitTitle
 
-        Dim ph As New SysalioNokiaTask
+        Dim ftnTask As New SysalioNokiaTask
         todo = Nothing
         todoIndices = Nothing
-        ph.ToDoRetrieveAll(todo, todoIndices)
+        ftnTask.ToDoRetrieveAll(todo, todoIndices)
 
         T5ListBox1.Items.Clear()
 
@@ -178,7 +178,7 @@ Partial Friend Class Form1
             End Try
         Next i
 
-        ph = Nothing
+        ftnTask = Nothing
 
         T5Label1.Text = T5ListBox1.Items.Count & " Items"
 
@@ -239,10 +239,10 @@ Partial Friend Class Form1
 
         If MsgBox("Are you sure you want to delete this ToDo?", vbYesNo + vbExclamation, "Confirmation") = MsgBoxResult.Yes Then
 
-            Dim ph As New SysalioNokiaTask
+            Dim ftnTask As New SysalioNokiaTask
             ' Deletes by the phone-side index, not by list position.
-            ph.ToDoDelete(todoIndices(T5ListBox1.SelectedIndex))
-            ph = Nothing
+            ftnTask.ToDoDelete(todoIndices(T5ListBox1.SelectedIndex))
+            ftnTask = Nothing
 
             loadT5ListBox(T5ListBox1.SelectedIndex)
 
@@ -270,15 +270,15 @@ Partial Friend Class Form1
                 prio = NokiaCLCalendar.TODO_PRIORITY.TODO_PRIORITY_MEDIUM
         End Select
 
-        Dim ph As New SysalioNokiaTask
+        Dim ftnTask As New SysalioNokiaTask
         Dim success As Boolean
         If mode = True Then
-            success = ph.ToDoCreate(T5TextBox2.Text, prio, mode, todoIndices(prevToDoListIndex))
+            success = ftnTask.ToDoCreate(T5TextBox2.Text, prio, mode, todoIndices(prevToDoListIndex))
         Else
-            success = ph.ToDoCreate(T5TextBox2.Text, prio, False, 0)
+            success = ftnTask.ToDoCreate(T5TextBox2.Text, prio, False, 0)
         End If
 
-        ph = Nothing
+        ftnTask = Nothing
 
         ' On failure the form stays in edit state, so the typed note is not lost.
         If success = True Then
