@@ -287,7 +287,7 @@ Public Class Connect
             ' itself is always sent.
             If ftRegMail.NotificationMode = 0 Then
                 Dim olMI As Outlook.MailItem = DirectCast(Item, Outlook.MailItem)
-                Dim ftSMS As New SysalioSMS(olApp, olMI, 3)
+                Dim ftSMS As New SysalioSMS(olApp, olMI, SysalioSMS.Type.MailNotification)
                 ftSMS.Send()
                 ftSMS = Nothing
                 olMI = Nothing

@@ -7,7 +7,7 @@ Imports Outlook = Microsoft.Office.Interop.Outlook
 Public Class SysalioSMS
 
     ''' <summary>
-    ''' MailNotification is the 3 that olApp_ItemSend passes for the SMS a sent mail gives each of
+    ''' MailNotification is the type that olApp_ItemSend passes for the SMS a sent mail gives each of
     ''' its recipients.
     ''' </summary>
     Public Enum Type
