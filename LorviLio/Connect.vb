@@ -522,7 +522,7 @@ Public Class Connect
         Try
 
             Dim ftO As New Options
-            Dim t As String = DirectCast(Ctrl, Office._CommandBarButton).Tag
+            Dim t As String = Ctrl.Tag
 
             If t = "SysalioMail insIcon" Then
                 ftO.ShowNode(Options.SelectedPanel.Mail)
@@ -542,7 +542,7 @@ Public Class Connect
     Private Sub insSendAsSMS_Click(ByVal Ctrl As Microsoft.Office.Core.CommandBarButton, ByRef CancelDefault As Boolean) Handles insSendAsSMS.Click
         addOutboxMonitor()
         Dim ftSMS As SysalioSMS
-        Dim t As String = DirectCast(Ctrl, Office._CommandBarButton).Tag
+        Dim t As String = Ctrl.Tag
         If t = "SysalioMail insSendAsSMS" Then
             ftSMS = New SysalioSMS(olApp, DirectCast(olApp.ActiveInspector.CurrentItem, Outlook.MailItem), SysalioSMS.Type.SendAsSMS)
         ElseIf t = "SysalioCalendar insSendAsSMS" Then
@@ -558,7 +558,7 @@ Public Class Connect
     End Sub
 
     Private Sub insReplyAsSMS_Click(ByVal Ctrl As Microsoft.Office.Core.CommandBarButton, ByRef CancelDefault As Boolean) Handles insReplyAsSMS.Click
-        If DirectCast(Ctrl, Office._CommandBarButton).Tag = "SysalioMail insReplyAsSMS" Then
+        If Ctrl.Tag = "SysalioMail insReplyAsSMS" Then
             addOutboxMonitor()
             Dim ftSMS As New SysalioSMS(olApp, DirectCast(olApp.ActiveInspector.CurrentItem, Outlook.MailItem), SysalioSMS.Type.ReplyAsSMS)
             ftSMS.Display()
@@ -567,7 +567,7 @@ Public Class Connect
     End Sub
 
     Private Sub insReplyAllAsSMS_Click(ByVal Ctrl As Microsoft.Office.Core.CommandBarButton, ByRef CancelDefault As Boolean) Handles insReplyAllAsSMS.Click
-        If DirectCast(Ctrl, Office._CommandBarButton).Tag = "SysalioMail insReplyAllAsSMS" Then
+        If Ctrl.Tag = "SysalioMail insReplyAllAsSMS" Then
             addOutboxMonitor()
             Dim ftSMS As New SysalioSMS(olApp, DirectCast(olApp.ActiveInspector.CurrentItem, Outlook.MailItem), SysalioSMS.Type.ReplyAllAsSMS)
             ftSMS.Display()
@@ -576,7 +576,7 @@ Public Class Connect
     End Sub
 
     Private Sub insSendToPhone_Click(ByVal Ctrl As Microsoft.Office.Core.CommandBarButton, ByRef CancelDefault As Boolean) Handles insSendToPhone.Click
-        Dim t As String = DirectCast(Ctrl, Office._CommandBarButton).Tag
+        Dim t As String = Ctrl.Tag
         If t = "SysalioMail insSendToPhone" Then
             Dim olMI As Outlook.MailItem = DirectCast(olApp.ActiveInspector.CurrentItem, Outlook.MailItem)
             ' Stores the mail body as a message in a "LorviLio" folder on the phone, not as an

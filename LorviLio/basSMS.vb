@@ -30,7 +30,7 @@ Module basSMS
     Dim f As Microsoft.Office.Interop.Outlook.MAPIFolder
     Dim i As Microsoft.Office.Interop.Outlook.ContactItem
 
-    f = CType(olApp.GetNamespace("MAPI"), Microsoft.Office.Interop.Outlook._NameSpace).GetDefaultFolder(Microsoft.Office.Interop.Outlook.OlDefaultFolders.olFolderContacts)
+    f = olApp.GetNamespace("MAPI").GetDefaultFolder(Microsoft.Office.Interop.Outlook.OlDefaultFolders.olFolderContacts)
     i = recursiveSearchAndOutputContact(inputField, inputMode, f)
     ' Backup subfolders are searched only when the default contacts tree has no match.
     If i Is Nothing Then
