@@ -718,8 +718,6 @@ Public Class Connect
                 End Try
                 ary2 = Nothing
                 ary3 = Nothing
-                ary2 = Nothing
-                ary3 = Nothing
 
                 foldObj = Nothing
                 ftSG = Nothing
@@ -758,13 +756,11 @@ Public Class Connect
             f = Nothing
 
             ' For a zero-length array the upper bound is -1, and nothing is moved.
-            Dim x As Integer = ary.GetUpperBound(0)
-            For i = 0 To x
+            For i = 0 To ary.GetUpperBound(0)
                 ary(i).Move(folderObj)
 
             Next i
             folderObj = Nothing
-            ary = Nothing
             ary = Nothing
             alert("Backup complete!")
         Catch
