@@ -677,17 +677,17 @@ Public Class Connect
             If frmFolder.ShowDialog() = DialogResult.OK Then
                 alert("Please wait!")
 
-                Dim ary As String()
-                Dim ary2 As String()
+                Dim phoneFolder As String()
+                Dim indices As String()
                 Dim i As Integer
-                Dim ary3 As String()
-                ary = frmFolder.GetFolder
-                ' ary(0) is the phone folder code and must fit a Byte (0 to 255). Otherwise CByte
-                ' throws and the outer Catch reports an unknown error. ary(1) is only used in the
-                ' folder name, for example "0123 SMS Backup (Inbox)".
-                Dim folderCode As Byte = CByte(ary(0))
-                Dim toFold As String = phoneNumber & " SMS Backup (" & ary(1) & ")"
-                ary2 = ftNokiaSMS.SMSRetrieveIndices(folderCode)
+                Dim sms As String()
+                phoneFolder = frmFolder.GetFolder
+                ' phoneFolder(0) is the phone folder code and must fit a Byte (0 to 255). Otherwise
+                ' CByte throws and the outer Catch reports an unknown error. phoneFolder(1) is only
+                ' used in the folder name, for example "0123 SMS Backup (Inbox)".
+                Dim folderCode As Byte = CByte(phoneFolder(0))
+                Dim toFold As String = phoneNumber & " SMS Backup (" & phoneFolder(1) & ")"
+                indices = ftNokiaSMS.SMSRetrieveIndices(folderCode)
                 Dim ftSG As New SysalioSMSGeneral(olApp)
                 Dim f As Outlook.MAPIFolder = ftSG.GetFolder(SysalioSMSGeneral.Folder.SMSCustom)
                 Dim foldObj As Outlook.MAPIFolder
@@ -706,18 +706,18 @@ Public Class Connect
                 ' Any failure ends the loop silently. Messages already stored stay in the folder,
                 ' and completion is still reported.
                 Try
-                    For i = 0 To ary2.GetUpperBound(0)
-                        ' ary3(1) is passed as the message and ary3(0) as the sender, the same
+                    For i = 0 To indices.GetUpperBound(0)
+                        ' sms(1) is passed as the message and sms(0) as the sender, the same
                         ' argument order as the received-SMS path.
-                        ary3 = ftNokiaSMS.SMSRetrieve(folderCode, ary2(i))
-                        Dim ftSMS As New SysalioSMS(olApp, ary3(1), ary3(0))
+                        sms = ftNokiaSMS.SMSRetrieve(folderCode, indices(i))
+                        Dim ftSMS As New SysalioSMS(olApp, sms(1), sms(0))
                         ftSMS.Receive(foldObj, False)
                         ftSMS = Nothing
                     Next i
                 Catch
                 End Try
-                ary2 = Nothing
-                ary3 = Nothing
+                indices = Nothing
+                sms = Nothing
 
                 foldObj = Nothing
                 ftSG = Nothing
@@ -734,8 +734,8 @@ Public Class Connect
         Try
             Dim ftCont As New SysalioNokiaContact(olApp)
             Dim i As Integer
-            Dim ary As Outlook.ContactItem()
-            ary = ftCont.ContactsRetrieveAllContacts
+            Dim contacts As Outlook.ContactItem()
+            contacts = ftCont.ContactsRetrieveAllContacts
             ftCont = Nothing
 
             Dim ftSG As New SysalioSMSGeneral(olApp)
@@ -756,12 +756,12 @@ Public Class Connect
             f = Nothing
 
             ' For a zero-length array the upper bound is -1, and nothing is moved.
-            For i = 0 To ary.GetUpperBound(0)
-                ary(i).Move(folderObj)
+            For i = 0 To contacts.GetUpperBound(0)
+                contacts(i).Move(folderObj)
 
             Next i
             folderObj = Nothing
-            ary = Nothing
+            contacts = Nothing
             alert("Backup complete!")
         Catch
             alert("An unknown error has occured!")
