@@ -588,15 +588,15 @@ Public Class Connect
             End If
             olMI = Nothing
         ElseIf t = "SysalioContacts insSendToPhone" Then
-            Dim olMI As Outlook.ContactItem = DirectCast(olApp.ActiveInspector.CurrentItem, Outlook.ContactItem)
-            Dim w As New SysalioNokiaContact()
-            If w.ContactsCreate(olMI) = True Then
+            Dim olCI As Outlook.ContactItem = DirectCast(olApp.ActiveInspector.CurrentItem, Outlook.ContactItem)
+            Dim ftCont As New SysalioNokiaContact()
+            If ftCont.ContactsCreate(olCI) = True Then
                 alert("Sending to phone complete!")
             Else
                 alert("Cannot send to phone! Check for proper connection to phone")
             End If
-            olMI = Nothing
-            w = Nothing
+            olCI = Nothing
+            ftCont = Nothing
         End If
     End Sub
 
@@ -890,12 +890,12 @@ Public Class Connect
             ' skip the next one.
             For Each oi In ot.Items.Cast(Of Object)().ToList()
                 If TypeOf oi Is Outlook.MailItem Then
-                    Dim mails As Outlook.MailItem = DirectCast(oi, Outlook.MailItem)
+                    Dim mail As Outlook.MailItem = DirectCast(oi, Outlook.MailItem)
                     ' Only items whose subject starts with "SMS Sending: " are sent; others stay
                     ' in the outbox.
-                    If mails.Subject.StartsWith("SMS Sending: ") Then
-                        If ftNokiaSMS.SMSSend(mails.Body, mails.To) = False Then
-                            Dim ftSMS As New SysalioSMS(olApp, "Message could not be sent to " & mails.To.Trim & vbCrLf & _
+                    If mail.Subject.StartsWith("SMS Sending: ") Then
+                        If ftNokiaSMS.SMSSend(mail.Body, mail.To) = False Then
+                            Dim ftSMS As New SysalioSMS(olApp, "Message could not be sent to " & mail.To.Trim & vbCrLf & _
                             "Please check your address book and send again!", "LorviLio System")
                             ftSMS.Receive(Nothing, True)
                             ftSMS = Nothing
@@ -903,12 +903,12 @@ Public Class Connect
                         ' The subject is rewritten even when SMSSend fails, for example "SMS
                         ' Sending: Hi" becomes "SMS Sent: Hi". A failure is reported only through
                         ' the system message received above.
-                        mails.Subject = mails.Subject.Replace("SMS Sending: ", "SMS Sent: ")
-                        ' mails is reassigned to the returned item so UnRead is set on that item.
-                        mails = ftSG.MoveToFolder(mails, SysalioSMSGeneral.Folder.SMSSent)
-                        mails.UnRead = False
+                        mail.Subject = mail.Subject.Replace("SMS Sending: ", "SMS Sent: ")
+                        ' mail is reassigned to the returned item so UnRead is set on that item.
+                        mail = ftSG.MoveToFolder(mail, SysalioSMSGeneral.Folder.SMSSent)
+                        mail.UnRead = False
                     End If
-                    mails = Nothing
+                    mail = Nothing
                 End If
             Next oi
         End If

@@ -34,10 +34,10 @@ Module basSMS
     i = recursiveSearchAndOutputContact(inputField, inputMode, f)
     ' Backup subfolders are searched only when the default contacts tree has no match.
     If i Is Nothing Then
-      Dim t As New SysalioSMSGeneral(olApp)
+      Dim ftSG As New SysalioSMSGeneral(olApp)
       Dim fd As Outlook.MAPIFolder
 
-      fd = t.GetFolder(SysalioSMSGeneral.Folder.Backup)
+      fd = ftSG.GetFolder(SysalioSMSGeneral.Folder.Backup)
       For Each f In fd.Folders
         ' Only contact folders are searched.
         If f.DefaultItemType = Outlook.OlItemType.olContactItem Then
@@ -46,7 +46,7 @@ Module basSMS
           If Not i Is Nothing Then Exit For
         End If
       Next
-      t = Nothing
+      ftSG = Nothing
     End If
     f = Nothing
     If i Is Nothing Then
