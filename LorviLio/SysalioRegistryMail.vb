@@ -31,7 +31,7 @@ Public Class SysalioRegistryMail
             key = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(sMailKey, False)
             ' A missing value reads as 0. SetValue stores an Integer as a DWORD, so CInt gets back
             ' the number that was written.
-            Return CInt(key.GetValue("NotificationMode", CInt(0)))
+            Return CInt(key.GetValue("NotificationMode", 0))
         End Get
         Set(ByVal Value As Integer)
             If Registry.CurrentUser.OpenSubKey(sMailKey) Is Nothing Then
@@ -96,7 +96,7 @@ Public Class SysalioRegistryMail
             key = Registry.CurrentUser.OpenSubKey(sMailKey, True)
             ' mailInit writes none of the alert values. Until one is set, AlertMode reads 0 and
             ' the alert flags read False.
-            Return CInt(key.GetValue("AlertMode", CInt(0)))
+            Return CInt(key.GetValue("AlertMode", 0))
         End Get
         Set(ByVal Value As Integer)
             If Registry.CurrentUser.OpenSubKey(sMailKey) Is Nothing Then
