@@ -153,7 +153,7 @@ Namespace Microsoft.Office.Core
         End Sub
     End Class
 
-    Public MustInherit Class _CommandBarButton
+    Public Class CommandBarButton
         Inherits CommandBarControl
 
         Public Property Style() As MsoButtonStyle
@@ -168,10 +168,6 @@ Namespace Microsoft.Office.Core
         Public Sub PasteFace()
             Picture = System.Windows.Forms.Clipboard.GetImage()
         End Sub
-    End Class
-
-    Public Class CommandBarButton
-        Inherits _CommandBarButton
 
         Public Event Click(ByVal Ctrl As CommandBarButton, ByRef CancelDefault As Boolean)
 

@@ -114,7 +114,7 @@ Namespace Microsoft.Office.Interop.Outlook
         End Function
     End Class
 
-    Public MustInherit Class _NameSpace
+    Public Class [NameSpace]
         Private ReadOnly defaults As New Dictionary(Of OlDefaultFolders, MAPIFolder)
 
         ''' <summary>The store: one root folder holding the default folders.</summary>
@@ -134,14 +134,6 @@ Namespace Microsoft.Office.Interop.Outlook
         Public Function GetDefaultFolder(ByVal FolderType As OlDefaultFolders) As MAPIFolder
             Return defaults(FolderType)
         End Function
-    End Class
-
-    Public Class [NameSpace]
-        Inherits _NameSpace
-
-        Friend Sub New(ByVal app As Application)
-            MyBase.New(app)
-        End Sub
     End Class
 
 #End Region
