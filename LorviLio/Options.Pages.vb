@@ -31,7 +31,7 @@ Partial Public Class Options
     ''' Expanding every node makes the nested mail notification node visible as soon as the form
     ''' opens.
     ''' </summary>
-    Private Sub frmOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Options_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         TreeView1.ExpandAll()
     End Sub
 
@@ -156,35 +156,35 @@ Partial Public Class Options
     ''' Selects the tree node for a page. This raises AfterSelect, which loads and shows that page.
     ''' </summary>
     Public Sub ShowNode(ByVal p As SelectedPanel)
-        Dim itemToExpand As TreeNode = Nothing
+        Dim nodeToSelect As TreeNode = Nothing
         Select Case p
             Case SelectedPanel.ProductRegistration
                 ' These indexes are positional. They must follow the order of the nodes in the
                 ' tree, and that order must in turn match the FullPath cases in
                 ' TreeView1_AfterSelect.
-                itemToExpand = TreeView1.Nodes(0).Nodes(0)
+                nodeToSelect = TreeView1.Nodes(0).Nodes(0)
             Case SelectedPanel.Configurations
-                itemToExpand = TreeView1.Nodes(0).Nodes(1)
+                nodeToSelect = TreeView1.Nodes(0).Nodes(1)
             Case SelectedPanel.Phone
-                itemToExpand = TreeView1.Nodes(0).Nodes(2)
+                nodeToSelect = TreeView1.Nodes(0).Nodes(2)
             Case SelectedPanel.Mail
-                itemToExpand = TreeView1.Nodes(1).Nodes(0)
+                nodeToSelect = TreeView1.Nodes(1).Nodes(0)
             Case SelectedPanel.MailNotification
-                itemToExpand = TreeView1.Nodes(1).Nodes(0).Nodes(0)
+                nodeToSelect = TreeView1.Nodes(1).Nodes(0).Nodes(0)
             Case SelectedPanel.Contacts
-                itemToExpand = TreeView1.Nodes(1).Nodes(1)
+                nodeToSelect = TreeView1.Nodes(1).Nodes(1)
             Case SelectedPanel.Calendar
-                itemToExpand = TreeView1.Nodes(1).Nodes(2)
+                nodeToSelect = TreeView1.Nodes(1).Nodes(2)
             Case SelectedPanel.Tasks
-                itemToExpand = TreeView1.Nodes(1).Nodes(3)
+                nodeToSelect = TreeView1.Nodes(1).Nodes(3)
         End Select
-        ' If p matches no case, itemToExpand stays Nothing. Any exception from the assignment is
+        ' If p matches no case, nodeToSelect stays Nothing. Any exception from the assignment is
         ' discarded, so an index that does not exist in the tree fails silently here.
         Try
-            TreeView1.SelectedNode = itemToExpand
+            TreeView1.SelectedNode = nodeToSelect
         Catch ex As Exception
         End Try
-        itemToExpand = Nothing
+        nodeToSelect = Nothing
     End Sub
 
 #Region "Products Registration"
